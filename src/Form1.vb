@@ -46,7 +46,7 @@ End Sub
     Private Sub 导出种子_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 导出种子.Click
         On Error Resume Next
         Dim I As Integer, v() As String
-        v = Split(Qvod地址栏.Text, vbNewLine)
+        v = Split(Replace(Qvod地址栏.Text, vbCrLf, vbLf), vbLf)
         If Qvod地址栏.Text <> "" Then
             If Not My.Computer.FileSystem.DirectoryExists(QsedPath.Text) Then
                 My.Computer.FileSystem.CreateDirectory(QsedPath.Text)
