@@ -45,7 +45,7 @@ End Sub
 
     Private Sub 导出种子_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 导出种子.Click
         On Error Resume Next
-        Dim I As Integer, v() As String
+        Dim I As Integer, v() As String, 错误 As String = ""
         v = Split(Replace(Qvod地址栏.Text, vbCrLf, vbLf), vbLf)
         If Qvod地址栏.Text <> "" Then
             If Not My.Computer.FileSystem.DirectoryExists(QsedPath.Text) Then
@@ -57,23 +57,28 @@ End Sub
                     tmp = v(I)
                     Dim tmparry() As String
                     tmparry = Split(tmp, "|")
-                    ' A qvod line is split on "|" and its third field becomes the file name.
-                    Dim 种子文件 As String = 种子文件路径(QsedPath.Text, tmparry(2))
+                    ' A qvod line is split on "|" and its third field becomes the file name; without one the line is skipped.
+                    Dim 种子文件 As String = Nothing
+                    种子文件 = 种子文件路径(QsedPath.Text, tmparry(2))
                     If 种子文件 IsNot Nothing Then
+                        Err.Clear()
                         My.Computer.FileSystem.WriteAllText(种子文件, Qvod种子前缀.Text & v(I) & Qvod种子后缀.Text, False, Encoding.Default)
+                        If Err.Number <> 0 Then 错误 = Err.Description
                     End If
                 Else
                     If InStr(1, v(I), "http://") <> 0 Then
                         Dim tmparry2() As String
                         tmparry2 = Split(v(I), "/")
-                        Dim 种子文件2 As String = 种子文件路径(QsedPath.Text, tmparry2(5))
+                        Dim 种子文件2 As String = 种子文件路径(QsedPath.Text, tmparry2(UBound(tmparry2)))
                         If 种子文件2 IsNot Nothing Then
+                            Err.Clear()
                             My.Computer.FileSystem.WriteAllText(种子文件2, Qvod种子前缀.Text & v(I) & Qvod种子后缀.Text, False, Encoding.Default)
+                            If Err.Number <> 0 Then 错误 = Err.Description
                         End If
                     End If
                 End If
             Next
-            MsgBox("完成")
+            If 错误 = "" Then MsgBox("完成") Else MsgBox(错误)
         Else
             MsgBox("Qvod地址输入栏不能为空")
         End If

@@ -34,16 +34,17 @@ Partial Public Class Form1Tests
     <Fact>
     Public Sub 导出种子每行一个文件()
         Dim 保存目录 As String = IO.Path.Combine(临时目录, "种子")
-        Dim 行 = {"qvod://1|AB|甲|", "qvod://2|CD|乙|", "http://host/d1/d2/丙", "qvod://3|EF|..\外|"}
+        ' An http line's last field names its file, whatever the depth of its path.
+        Dim 行 = {"qvod://1|AB|甲|", "qvod://2|CD|乙|", "http://host/d1/d2/丙", "http://host/丁", "http://host/d1/d2/d3/戊", "qvod://3|EF|..\外|"}
         Using 窗口 = 打开窗口()
             窗口.QsedPath.Text = 保存目录
             ' Lines typed under Mono end in LF; pasted ones in CRLF.
             For Each 换行 In {vbLf, vbCrLf}
                 窗口.Qvod地址栏.Text = Join(行, 换行)
                 Assert.Equal("完成", 导出(窗口))
-                Assert.Equal(3, IO.Directory.GetFiles(保存目录).Length)
-                For i = 0 To 2
-                    Dim 名称 As String = {"甲", "乙", "丙"}(i)
+                Assert.Equal(5, IO.Directory.GetFiles(保存目录).Length)
+                For i = 0 To 4
+                    Dim 名称 As String = {"甲", "乙", "丙", "丁", "戊"}(i)
                     Assert.Equal(窗口.Qvod种子前缀.Text & 行(i) & 窗口.Qvod种子后缀.Text, IO.File.ReadAllText(IO.Path.Combine(保存目录, 名称 & ".qsed")))
                 Next
                 ' The "..\外" line leads outside the folder and is skipped.
@@ -53,6 +54,11 @@ Partial Public Class Form1Tests
             窗口.Qvod地址栏.Text = ""
             Assert.Equal("Qvod地址输入栏不能为空", 导出(窗口))
             Assert.False(IO.Directory.Exists(保存目录))
+            ' A folder that can't be made under a file: the failure shows, not 完成.
+            IO.File.WriteAllText(保存目录, "")
+            窗口.QsedPath.Text = IO.Path.Combine(保存目录, "子")
+            窗口.Qvod地址栏.Text = 行(0)
+            Assert.NotEqual("完成", 导出(窗口))
         End Using
     End Sub
 
