@@ -141,6 +141,7 @@ End Sub
             广告数值 = 0
             广告链接 = Split(广告数组(广告数值), "$")(0)
             广告栏.Text = Split(广告数组(广告数值), "$")(1)
+            广告数值 = 广告数值 + 1
         End If
     End Sub
 End Class
