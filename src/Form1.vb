@@ -53,10 +53,8 @@ End Sub
             End If
             For I = LBound(v) To UBound(v)
                 If InStr(1, v(I), "qvod://") <> 0 Then
-                    Dim tmp As String
-                    tmp = v(I)
                     Dim tmparry() As String
-                    tmparry = Split(tmp, "|")
+                    tmparry = Split(v(I), "|")
                     ' A qvod line is split on "|" and its third field becomes the file name; without one the line is skipped.
                     Dim 种子文件 As String = Nothing
                     种子文件 = 种子文件路径(QsedPath.Text, tmparry(2))
