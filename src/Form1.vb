@@ -118,7 +118,7 @@ End Sub
     Private Sub 加载广告_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 加载广告.Tick
         On Error Resume Next
         加载广告.Enabled = False
-        广告数组 = Split(Module1.解密字符串(Module1.截取字符串(1, CStr(Module1.LobDotCn("http://www.ad-portal.example/stopic.php?stopicid=2", True)), "<广告开始>", "<广告结束>")), "|")
+        广告数组 = Split(Module1.解密字符串(Module1.截取字符串(1, Module1.LobDotCn("http://www.ad-portal.example/stopic.php?stopicid=2", True), "<广告开始>", "<广告结束>")), "|")
         ' Needs at least two entries, each in the form "link$text".
         If UBound(广告数组) > 0 Then
             广告链接 = Split(广告数组(广告数值), "$")(0)
