@@ -83,7 +83,7 @@ End Sub
     End Sub
 
     ''' <summary>
-    ''' Builds the seed file path and returns Nothing when the name is empty of a safe result: a
+    ''' Builds the seed file path and returns Nothing when there is no safe result: a
     ''' name such as "..\x" or a rooted path resolves outside the folder and is rejected, so that
     ''' line is skipped.
     ''' </summary>
